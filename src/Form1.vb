@@ -378,7 +378,7 @@ Partial Public Class Form1
     ''' neighbours, over the sum of the weights.
     ''' </summary>
     Private Sub convolve(ByVal center As Integer, ByVal neighbour As Integer)
-        Dim data As Byte(), stride As Integer
+        Dim data As Byte() = Nothing, stride As Integer
         Dim pix As Bitmap = pixelcopy(data, stride)
         Dim result As Byte() = data.Clone()
         Dim around As Integer() = {-stride - 3, -stride, -stride + 3, -3, 3, stride - 3, stride, stride + 3}
@@ -409,7 +409,7 @@ Partial Public Class Form1
 
     Private Sub ButtonPixelize_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPixelize.Click
         Const block As Integer = 8
-        Dim data As Byte(), stride As Integer
+        Dim data As Byte() = Nothing, stride As Integer
         Dim pix As Bitmap = pixelcopy(data, stride)
         For top As Integer = 0 To pix.Height - 1 Step block
             For left As Integer = 0 To pix.Width - 1 Step block
@@ -467,7 +467,7 @@ Partial Public Class Form1
         Dim frame As Rectangle = Rectangle.Intersect(New Rectangle(0, 0, bmp.Width, bmp.Height), Rectangle.Round(New RectangleF(eyeframe.X * scale, eyeframe.Y * scale, eyeframe.Width * scale, eyeframe.Height * scale)))
         ' A pixel is red when its red exceeds its green and blue by the Threshold's margin.
         Dim margin As Integer = TrackBar1.Value * 10
-        Dim data As Byte(), stride As Integer
+        Dim data As Byte() = Nothing, stride As Integer
         Dim pix As Bitmap = pixelcopy(data, stride)
         For y As Integer = frame.Top To frame.Bottom - 1
             For i As Integer = y * stride + frame.Left * 3 To y * stride + (frame.Right - 1) * 3 Step 3

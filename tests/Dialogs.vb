@@ -1,6 +1,7 @@
 Imports System.Reflection
 
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+' One test at a time, all on one thread, since the forms and their timers belong to the thread that made them.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True, MaxParallelThreads:=1)>
 
 ''' <summary>
 ''' Answers, in order, the modal dialogs that the program opens while a test clicks, as a user
@@ -10,26 +11,33 @@ Friend Module Dialogs
     Public ReadOnly Seen As New List(Of String)
     Private ReadOnly replies As New Queue(Of Action(Of Form))
     Private ReadOnly answered As New HashSet(Of Form)
+    Private ReadOnly waited As New Dictionary(Of Form, Date)
     Private ticker As Timer
 
     Public Sub Answer(ParamArray actions As Action(Of Form)())
         Seen.Clear()
         answered.Clear()
+        waited.Clear()
         replies.Clear()
         For Each a In actions
             replies.Enqueue(a)
         Next
-        ' A timer of the calling thread's own, since xunit may run each test on another thread.
-        If ticker IsNot Nothing Then ticker.Dispose()
-        ticker = New Timer With {.Interval = 50}
-        AddHandler ticker.Tick, AddressOf Tick
+        If ticker Is Nothing Then
+            ticker = New Timer With {.Interval = 50}
+            AddHandler ticker.Tick, AddressOf Tick
+        End If
         ticker.Start()
     End Sub
 
     Private Sub Tick(sender As Object, e As EventArgs)
-        answered.RemoveWhere(Function(f) Not f.Visible)
         For Each f As Form In Application.OpenForms
-            If f.Modal AndAlso f.Visible AndAlso answered.Add(f) Then
+            ' A dialog is answered once it has been up a while: Mono's file dialog deadlocks when it
+            ' closes while still making the thumbnails of the folder's images.
+            If f.Modal AndAlso f.Visible AndAlso Not answered.Contains(f) Then
+                If Not waited.ContainsKey(f) Then waited(f) = Date.Now
+                If Date.Now - waited(f) < TimeSpan.FromMilliseconds(400) Then Return
+                answered.Add(f)
+                waited.Remove(f)
                 Dim field = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                 Seen.Add(f.Text & ": " & If(field Is Nothing, "", CStr(field.GetValue(f))))
                 If replies.Count = 0 Then f.Close() Else replies.Dequeue()(f)
@@ -71,17 +79,17 @@ Friend Module Dialogs
         Return Nothing
     End Function
 
-    ''' <summary>A folder of its own with images named in order, 40, 41, … pixels wide, 30 high, in a pattern.</summary>
-    Public Function ImageFolder(ParamArray names As String()) As String
+    ''' <summary>A folder of its own with images named in order, each a colour gradient under a hatch,
+    ''' 40, 41, … pixels wide and 30 high, or as wide as width and three quarters as high.</summary>
+    Public Function ImageFolder(width As Integer, ParamArray names As String()) As String
         Dim folder = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
         Directory.CreateDirectory(folder)
         For i = 0 To names.Length - 1
-            Using pic As New Bitmap(40 + i, 30)
-                For x = 0 To pic.Width - 1
-                    For y = 0 To pic.Height - 1
-                        pic.SetPixel(x, y, Color.FromArgb(100 + (x * 7 + y * 13) Mod 100, 120, 140 - (x * 11) Mod 60))
-                    Next
-                Next
+            Using pic As New Bitmap(If(width = 0, 40 + i, width), If(width = 0, 30, width * 3 \ 4))
+                Using gr = Graphics.FromImage(pic), brush As New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(pic.Width, pic.Height), Color.FromArgb(100, 120, 140), Color.FromArgb(200, 120, 80))
+                    gr.FillRectangle(brush, 0, 0, pic.Width, pic.Height)
+                    gr.FillRectangle(New Drawing2D.HatchBrush(Drawing2D.HatchStyle.DiagonalCross, Color.FromArgb(60, Color.Black), Color.Transparent), 0, 0, pic.Width, pic.Height)
+                End Using
                 pic.Save(Path.Combine(folder, names(i)), If(names(i).EndsWith(".png"), Imaging.ImageFormat.Png, Imaging.ImageFormat.Jpeg))
             End Using
             If names(i).EndsWith(".jpg") Then
@@ -96,6 +104,8 @@ Friend Module Dialogs
 
     ''' <summary>A new main window, started with no saved settings, with the file opened through Open File.</summary>
     Public Function Started(Optional file As String = Nothing) As Redeye.Form1
+        ' xunit's own continuations must not wait on a Windows Forms context that nothing pumps.
+        WindowsFormsSynchronizationContext.AutoInstall = False
         Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\Northwind Pixel Inc\TelraRen", False)
         Dim main As New Redeye.Form1
         main.Show()

@@ -1,7 +1,7 @@
 Public Class FileTests
     <Fact>
     Public Sub OpenShowsTheFileAndEnablesTheEditing()
-        Dim folder = ImageFolder("a.jpg", "b.png", "c.jpg")
+        Dim folder = ImageFolder(0, "a.jpg", "b.png", "c.jpg")
         File.WriteAllText(Path.Combine(folder, "notes.txt"), "")
         Using main = Started(Path.Combine(folder, "b.png"))
             Assert.Equal(41, Redeye.bmp.Width)
@@ -16,7 +16,7 @@ Public Class FileTests
 
     <Fact>
     Public Sub ImageInformationReportsTheFilesPPI()
-        Dim folder = ImageFolder("a.jpg")
+        Dim folder = ImageFolder(0, "a.jpg")
         Using main = Started(Path.Combine(folder, "a.jpg"))
             Answer(Press("OK"))
             main.ImageInformationToolStripMenuItem.PerformClick()
@@ -26,7 +26,7 @@ Public Class FileTests
 
     <Fact>
     Public Sub AFileThatCannotBeReadKeepsTheCurrentImage()
-        Dim folder = ImageFolder("a.png")
+        Dim folder = ImageFolder(0, "a.png")
         File.WriteAllText(Path.Combine(folder, "broken.jpg"), "not an image")
         Using main = Started(Path.Combine(folder, "a.png"))
             Dim before = Redeye.bmp
@@ -40,7 +40,7 @@ Public Class FileTests
 
     <Fact>
     Public Sub NextAndPreviousStepThroughTheFolderAndStopAtItsEnds()
-        Dim folder = ImageFolder("a.png", "b.png", "c.png")
+        Dim folder = ImageFolder(0, "a.png", "b.png", "c.png")
         Using main = Started(Path.Combine(folder, "b.png"))
             main.ButtonOpenNext.PerformClick()
             Assert.Equal("c.png", main.ToolStripStatusLabel1.Text)
@@ -58,7 +58,7 @@ Public Class FileTests
 
     <Fact>
     Public Sub SaveAsWritesTheChosenFormatAndAsksTheJPEGQuality()
-        Dim folder = ImageFolder("a.png")
+        Dim folder = ImageFolder(0, "a.png")
         Using main = Started(Path.Combine(folder, "a.png"))
             Dim proposed As String = Nothing
             Answer(Sub(f)
@@ -91,7 +91,7 @@ Public Class FileTests
 
     <Fact>
     Public Sub ZoomShowsThePictureWholeAtFourAndAQuarterLargerEachStep()
-        Dim folder = ImageFolder("a.png")
+        Dim folder = ImageFolder(0, "a.png")
         Using main = Started(Path.Combine(folder, "a.png"))
             ' Whole: one side fills Panel1 (less its border), the other fits, and the aspect is kept.
             Dim whole = main.PictureBox1.Size
