@@ -101,8 +101,12 @@ Partial Public Class Form1
         brighteningfactor = RegKey.GetValue("Brightening", 5)
         JPEGprompt = RegKey.GetValue("JPEGprompt", False)
         RegKey.Close()
-        OpenNextFileToolStripMenuItem.ShortcutKeys = Keys.F9
-        OpenPreviousFileToolStripMenuItem.ShortcutKeys = Keys.F8
+        Me.KeyPreview = True
+    End Sub
+
+    Private Sub Form1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+        If e.KeyCode = Keys.F9 Then opennextprior(1)
+        If e.KeyCode = Keys.F8 Then opennextprior(-1)
     End Sub
 
     Private Sub closeit()
@@ -458,7 +462,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub PictureBox1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PictureBox1.Paint
-        e.Graphics.DrawRectangle(Pens.Yellow, eyeframe)
+        If Not eyeframe.IsEmpty Then e.Graphics.DrawRectangle(Pens.Yellow, eyeframe)
     End Sub
 
     Private Sub MenuItemRemoveRedEye_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItemRemoveRedEye.Click
