@@ -58,6 +58,36 @@ Public Class EditTests
     End Sub
 
     <Fact>
+    Public Sub ResizeRefusesAnIncompatibleBorderAndTakesASpecifiedSizeCroppedRound()
+        Using main = Started(Path.Combine(ImageFolder(0, "a.jpg"), "a.jpg"))
+            Dim border = -1
+            Answer(Sub(f)
+                       Dim resize = DirectCast(f, Redeye.Form2)
+                       ' 2 x 3 Inch cannot take a 3/4 inch border: a message, and no border again.
+                       resize.ListBox1.SelectedIndex = 0
+                       f.BeginInvoke(Sub()
+                                         resize.ListBox2.SelectedIndex = 4
+                                         border = resize.ListBox2.SelectedIndex
+                                         resize.ListBox1.SelectedIndex = 6
+                                         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(resize.ListBox1, {EventArgs.Empty})
+                                         resize.RadioButtonEllipse2.Checked = True
+                                         resize.ButtonRotate.PerformClick()
+                                         resize.ButtonZoomIn.PerformClick()
+                                         resize.Button1.PerformClick()
+                                     End Sub)
+                   End Sub, Press("OK"), Type("3 x 4"))
+            main.ButtonResize.PerformClick()
+            Assert.Equal(0, border)
+            Assert.StartsWith("Error: Incompatible paper size", Seen(1))
+            Assert.Equal(New SizeF(3, 4), Redeye.photosize)
+            Assert.Equal("3 x 4", Redeye.specialsize)
+            ' Round: the corners are white, the centre is the picture.
+            Assert.Equal(Color.White.ToArgb(), Redeye.bmp.GetPixel(0, 0).ToArgb())
+            Assert.NotEqual(Color.White.ToArgb(), Redeye.bmp.GetPixel(Redeye.bmp.Width \ 2, Redeye.bmp.Height \ 2).ToArgb())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ResizeClosedWithCancelChangesNothing()
         Using main = Started(Path.Combine(ImageFolder(0, "a.jpg"), "a.jpg"))
             Dim before = Redeye.bmp
