@@ -79,7 +79,7 @@ Public Class ColorTests
                 Next
             Next
             ' The designer hides the button, so its Click is raised directly.
-            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.ButtonPixelize, {EventArgs.Empty})
+            Raise(main.ButtonPixelize, "OnClick", EventArgs.Empty)
             Assert.Equal(sum \ 64, Redeye.bmp.GetPixel(0, 0).G)
             Assert.Equal(Redeye.bmp.GetPixel(0, 0), Redeye.bmp.GetPixel(7, 7))
             Assert.NotEqual(Redeye.bmp.GetPixel(7, 7), Redeye.bmp.GetPixel(8, 8))

@@ -70,6 +70,11 @@ Friend Module Dialogs
                End Sub
     End Function
 
+    ' Raises a control's event, such as OnClick, where no public call does it.
+    Public Sub Raise(target As Control, method As String, e As EventArgs)
+        GetType(Control).GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {e})
+    End Sub
+
     Public Function Find(Of T As Control)(parent As Control, match As Func(Of T, Boolean)) As T
         For Each c As Control In parent.Controls
             If TypeOf c Is T AndAlso match(DirectCast(c, T)) Then Return DirectCast(c, T)

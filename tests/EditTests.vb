@@ -69,7 +69,7 @@ Public Class EditTests
                                          resize.ListBox2.SelectedIndex = 4
                                          border = resize.ListBox2.SelectedIndex
                                          resize.ListBox1.SelectedIndex = 6
-                                         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(resize.ListBox1, {EventArgs.Empty})
+                                         Raise(resize.ListBox1, "OnClick", EventArgs.Empty)
                                          resize.RadioButtonEllipse2.Checked = True
                                          resize.ButtonRotate.PerformClick()
                                          resize.ButtonZoomIn.PerformClick()

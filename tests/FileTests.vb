@@ -52,10 +52,9 @@ Public Class FileTests
             main.ButtonOpenPrior.PerformClick()
             Assert.Equal("a.png", main.ToolStripStatusLabel1.Text)
             ' The keys that the arrows' tooltips name: F9 next, F8 previous.
-            Dim keydown = GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-            keydown.Invoke(main, {New KeyEventArgs(Keys.F9)})
+            Raise(main, "OnKeyDown", New KeyEventArgs(Keys.F9))
             Assert.Equal("b.png", main.ToolStripStatusLabel1.Text)
-            keydown.Invoke(main, {New KeyEventArgs(Keys.F8)})
+            Raise(main, "OnKeyDown", New KeyEventArgs(Keys.F8))
             Assert.Equal("a.png", main.ToolStripStatusLabel1.Text)
             main.ButtonOpenPrior.PerformClick()
             Assert.Equal(40, Redeye.bmp.Width)

@@ -19,10 +19,6 @@ Public Class RedEyeTextHelpTests
         Return file
     End Function
 
-    Private Sub Raise(target As Control, method As String, e As EventArgs)
-        GetType(Control).GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, {e})
-    End Sub
-
     ' Outline Eye, then a drag on the picture from one bitmap pixel to another.
     Private Sub Outline(main As Redeye.Form1, from As Point, [to] As Point)
         main.ButtonRedEye.PerformClick()
