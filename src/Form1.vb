@@ -311,15 +311,9 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub ButtonRotateClowckwise_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRotateClowckwise.Click
+    Private Sub Rotate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRotateClowckwise.Click, ButtonRotateCounterClockwise.Click
         Dim pix As New Bitmap(bmp)
-        pix.RotateFlip(RotateFlipType.Rotate90FlipNone)
-        changebmp(pix)
-    End Sub
-
-    Private Sub ButtonRotateCounterClockwise_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRotateCounterClockwise.Click
-        Dim pix As New Bitmap(bmp)
-        pix.RotateFlip(RotateFlipType.Rotate270FlipNone)
+        If sender Is ButtonRotateClowckwise Then pix.RotateFlip(RotateFlipType.Rotate90FlipNone) Else pix.RotateFlip(RotateFlipType.Rotate270FlipNone)
         changebmp(pix)
     End Sub
 
