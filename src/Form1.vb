@@ -171,7 +171,8 @@ Partial Public Class Form1
             ' Read through a stream that is closed at once, so that the file is not kept locked.
             Using fs As New FileStream(filename, FileMode.Open, FileAccess.Read), img As Image = Image.FromStream(fs)
                 pic = New Bitmap(img)
-                pic.SetResolution(img.HorizontalResolution, img.VerticalResolution)
+                ' A picture that reports no resolution (a BMP under Mono) opens at 96 PPI.
+                pic.SetResolution(If(img.HorizontalResolution > 0, img.HorizontalResolution, 96), If(img.VerticalResolution > 0, img.VerticalResolution, 96))
             End Using
             bmp = pic
             bmp_backup0 = New Bitmap(pic)

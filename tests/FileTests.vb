@@ -21,6 +21,16 @@ Public Class FileTests
             Answer(Press("OK"))
             main.ImageInformationToolStripMenuItem.PerformClick()
             Assert.StartsWith("Information: Source Graphics Format: JPEG" & vbCrLf & "Width: 40 pixels, 150 PPI, 0.27 Inches" & vbCrLf & "Height: 30 pixels, 150 PPI, 0.20 Inches", Seen(0))
+            ' A BMP, which reports no resolution under Mono, opens at 96 PPI.
+            Using pic As New Bitmap(48, 24)
+                pic.Save(Path.Combine(folder, "b.bmp"), Imaging.ImageFormat.Bmp)
+            End Using
+            Answer(Choose(Path.Combine(folder, "b.bmp")))
+            main.OpenFileToolStripMenuItem.PerformClick()
+            Assert.Equal("b.bmp", main.ToolStripStatusLabel1.Text)
+            Answer(Press("OK"))
+            main.ImageInformationToolStripMenuItem.PerformClick()
+            Assert.StartsWith("Information: Source Graphics Format: Bitmap" & vbCrLf & "Width: 48 pixels, 96 PPI, 0.50 Inches", Seen(0))
         End Using
     End Sub
 
