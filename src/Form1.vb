@@ -470,7 +470,7 @@ Partial Public Class Form1
         Dim pix As Bitmap = pixelcopy(data, stride)
         For y As Integer = frame.Top To frame.Bottom - 1
             For i As Integer = y * stride + frame.Left * 3 To y * stride + (frame.Right - 1) * 3 Step 3
-                If data(i + 2) - Math.Max(data(i), data(i + 1)) > margin Then data(i + 2) = (CInt(data(i)) + data(i + 1)) \ 2
+                If CInt(data(i + 2)) - Math.Max(data(i), data(i + 1)) > margin Then data(i + 2) = (CInt(data(i)) + data(i + 1)) \ 2
             Next
         Next
         eyeframe = Rectangle.Empty

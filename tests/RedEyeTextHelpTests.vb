@@ -1,15 +1,16 @@
 Public Class RedEyeTextHelpTests
-    Private Shared ReadOnly grey As Color = Color.FromArgb(100, 100, 100)
+    ' Its green and blue exceed its red, so it is no red at all.
+    Private Shared ReadOnly sky As Color = Color.FromArgb(90, 140, 200)
     Private Shared ReadOnly red As Color = Color.FromArgb(200, 60, 60)
     ' Its red exceeds green and blue by 60: red at the Threshold's 5, not at 10.
     Private Shared ReadOnly reddish As Color = Color.FromArgb(170, 110, 110)
 
-    ' A grey picture with a red eye inside the frame to be dragged and another outside it.
+    ' A sky-blue picture with a red eye inside the frame to be dragged and another outside it.
     Private Function EyeFile() As String
         Dim file = Path.Combine(ImageFolder(0), "eyes.png")
         Using pic As New Bitmap(40, 30)
             Using gr = Graphics.FromImage(pic)
-                gr.Clear(grey)
+                gr.Clear(sky)
                 gr.FillRectangle(New SolidBrush(red), 10, 10, 4, 4)
                 gr.FillRectangle(New SolidBrush(red), 30, 10, 4, 4)
             End Using
@@ -40,7 +41,7 @@ Public Class RedEyeTextHelpTests
             Assert.True(eye.R <= 60 And eye.G = 60)
             Assert.True(Redeye.bmp.GetPixel(14, 14).R <= 110)
             Assert.Equal(red.ToArgb(), Redeye.bmp.GetPixel(31, 11).ToArgb())
-            Assert.Equal(grey.ToArgb(), Redeye.bmp.GetPixel(9, 9).ToArgb())
+            Assert.Equal(sky.ToArgb(), Redeye.bmp.GetPixel(9, 9).ToArgb())
             main.ButtonUndoLast.PerformClick()
             Assert.Equal(red.ToArgb(), Redeye.bmp.GetPixel(11, 11).ToArgb())
         End Using
