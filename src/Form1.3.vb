@@ -12,12 +12,12 @@ Partial Public Class Form1
     Private currentfilename_full As String
 
     Private Sub ImageInformationToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImageInformationToolStripMenuItem.Click
-        ' Opened outside the Try, so a file that cannot be read throws to the caller instead of
-        ' being caught below.
-        Dim bmp7 As Bitmap = New Bitmap(currentfilename_full)
+        ' Opened inside the Try, so a file that cannot be read is reported below.
+        Dim bmp7 As Bitmap = Nothing
 
 
         Try
+            bmp7 = New Bitmap(currentfilename_full)
 
 
             Dim titwidth As String
@@ -123,6 +123,7 @@ Partial Public Class Form1
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
             If Not bmp7 Is Nothing Then
                 bmp7.Dispose()
@@ -155,6 +156,7 @@ Partial Public Class Form1
         Dim formset As New FormSetup
         ' Show top-level modal form.
         formset.ShowDialog()
+        formset.Dispose()
     End Sub
 
     Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click

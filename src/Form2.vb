@@ -120,8 +120,8 @@ Public Class Form2
                 Case 1
                     ' bordersize is in bitmap pixels, measured from pixels per inch across the
                     ' width. It must be computed before sz shrinks. For example, 1200 px over 4 in
-                    ' is 300 ppi, and 300 * 0.15 gives 45 px.
-                    bordersize = bmp.Width / sz.Width * 0.15
+                    ' is 300 ppi, and 300 * 0.125 gives 37.5 px.
+                    bordersize = bmp.Width / sz.Width * 0.125
                     sz.Width = sz.Width - 0.25
                     sz.Height = sz.Height - 0.25
                 Case 2
@@ -277,6 +277,7 @@ Public Class Form2
                     ' pix2 is cleared to white and pix is drawn through the elliptical clip, so
                     ' everything outside the ellipse stays white.
                     Dim pix2 As New Bitmap(pix)
+                    gr.Dispose()
                     gr = Graphics.FromImage(pix2)
                     gr.Clear(Color.White)
                     r2 = New Rectangle(0, 0, pix.Width, pix.Height)
@@ -288,6 +289,7 @@ Public Class Form2
                     bmp = New Bitmap(pix2)
                     gr.Dispose()
                     pix2.Dispose()
+                    pix.Dispose()
                 Catch ex As Exception
                     MessageBox.Show(ex.Message)
                 End Try

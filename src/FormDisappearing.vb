@@ -69,6 +69,9 @@ Public Class FormDisappearing
 
         gr.FillPath(myBrush, graphics_path)
         graphics_path.Dispose()
+        myBrush.Dispose()
+        myPen.Dispose()
+        gr.Dispose()
     End Sub
 
     Private Sub Label1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label1.Click
