@@ -49,7 +49,7 @@ Partial Public Class Form1
         Me.TrackBar2 = New System.Windows.Forms.TrackBar
         Me.GroupBox4 = New System.Windows.Forms.GroupBox
         Me.ButtonRotateCounterClockwise = New System.Windows.Forms.Button
-        Me.ButtonRotateClowckwise = New System.Windows.Forms.Button
+        Me.ButtonRotateClockwise = New System.Windows.Forms.Button
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip
         Me.FileToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.OpenFileToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -414,7 +414,7 @@ Partial Public Class Form1
         'GroupBox4
         '
         Me.GroupBox4.Controls.Add(Me.ButtonRotateCounterClockwise)
-        Me.GroupBox4.Controls.Add(Me.ButtonRotateClowckwise)
+        Me.GroupBox4.Controls.Add(Me.ButtonRotateClockwise)
         Me.GroupBox4.Enabled = False
         Me.GroupBox4.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.GroupBox4.Location = New System.Drawing.Point(631, 67)
@@ -433,14 +433,14 @@ Partial Public Class Form1
         Me.ButtonRotateCounterClockwise.Size = New System.Drawing.Size(32, 24)
         Me.ButtonRotateCounterClockwise.TabIndex = 30
         '
-        'ButtonRotateClowckwise
+        'ButtonRotateClockwise
         '
-        Me.ButtonRotateClowckwise.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.ButtonRotateClowckwise.Image = CType(resources.GetObject("ButtonRotateClowckwise.Image"), System.Drawing.Image)
-        Me.ButtonRotateClowckwise.Location = New System.Drawing.Point(28, 30)
-        Me.ButtonRotateClowckwise.Name = "ButtonRotateClowckwise"
-        Me.ButtonRotateClowckwise.Size = New System.Drawing.Size(32, 24)
-        Me.ButtonRotateClowckwise.TabIndex = 29
+        Me.ButtonRotateClockwise.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.ButtonRotateClockwise.Image = CType(resources.GetObject("ButtonRotateClockwise.Image"), System.Drawing.Image)
+        Me.ButtonRotateClockwise.Location = New System.Drawing.Point(28, 30)
+        Me.ButtonRotateClockwise.Name = "ButtonRotateClockwise"
+        Me.ButtonRotateClockwise.Size = New System.Drawing.Size(32, 24)
+        Me.ButtonRotateClockwise.TabIndex = 29
         '
         'MenuStrip1
         '

@@ -47,7 +47,7 @@ Partial Public Class Form1
 	Friend WithEvents ButtonPixelize As System.Windows.Forms.Button
 	Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
 	Friend WithEvents ButtonRotateCounterClockwise As System.Windows.Forms.Button
-    Friend WithEvents ButtonRotateClowckwise As System.Windows.Forms.Button
+    Friend WithEvents ButtonRotateClockwise As System.Windows.Forms.Button
     ''' <summary>
     ''' Friend makes these menu items and status labels reachable from any code in the same
     ''' assembly. Making them Private would break any such outside access.
@@ -312,9 +312,9 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub Rotate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRotateClowckwise.Click, ButtonRotateCounterClockwise.Click
+    Private Sub Rotate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRotateClockwise.Click, ButtonRotateCounterClockwise.Click
         Dim pix As New Bitmap(bmp)
-        If sender Is ButtonRotateClowckwise Then pix.RotateFlip(RotateFlipType.Rotate90FlipNone) Else pix.RotateFlip(RotateFlipType.Rotate270FlipNone)
+        If sender Is ButtonRotateClockwise Then pix.RotateFlip(RotateFlipType.Rotate90FlipNone) Else pix.RotateFlip(RotateFlipType.Rotate270FlipNone)
         changebmp(pix)
     End Sub
 
