@@ -1,6 +1,4 @@
-Imports System.IO.Path
 Imports System.Drawing.Imaging
-Imports Microsoft.VisualBasic.Logging
 
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
@@ -13,56 +11,53 @@ Partial Public Class Form1
 
     Private Sub ImageInformationToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImageInformationToolStripMenuItem.Click
         ' Opened inside the Try, so a file that cannot be read is reported below.
-        Dim bmp7 As Bitmap = Nothing
+        Dim filebmp As Bitmap = Nothing
 
 
         Try
-            bmp7 = New Bitmap(currentfilename_full)
+            filebmp = New Bitmap(currentfilename_full)
 
 
-            Dim titwidth As String
-            Dim tithast As String
-            Dim titres As String
-            Dim titinch As String
+            Dim widthline As String
+            Dim heightline As String
+            Dim formatline As String
 
 
-            Dim imafom As String
+            Dim formatname As String
 
             Dim i As Integer
-            Dim x As Integer
-            Dim wid As Single
-            Dim mwid As String
-            Dim hig As Single
-            Dim mhig As String
+            Dim ppi As Integer
+            Dim widthinches As Single
+            Dim heightinches As Single
 
 
             ' For a TIFF, the first frame is made active so a multi-page file reports its first
             ' page, and the label is refined from the property item with Id 259.
-            If bmp7.RawFormat.Equals(System.Drawing.Imaging.ImageFormat.Tiff) Then
-                Dim frame As FrameDimension = New FrameDimension(bmp7.FrameDimensionsList(0))
-                bmp7.SelectActiveFrame(frame, 0)
-                imafom = "TIFF"
-                If bmp7.RawFormat.Equals(System.Drawing.Imaging.ImageFormat.Tiff) Then
-                    Dim pa As Imaging.PropertyItem() = bmp7.PropertyItems
-                    For i = 0 To pa.Length - 1
-                        If pa(i).Id = 259 Then
+            If filebmp.RawFormat.Equals(System.Drawing.Imaging.ImageFormat.Tiff) Then
+                Dim frame As FrameDimension = New FrameDimension(filebmp.FrameDimensionsList(0))
+                filebmp.SelectActiveFrame(frame, 0)
+                formatname = "TIFF"
+                If filebmp.RawFormat.Equals(System.Drawing.Imaging.ImageFormat.Tiff) Then
+                    Dim properties As Imaging.PropertyItem() = filebmp.PropertyItems
+                    For i = 0 To properties.Length - 1
+                        If properties(i).Id = 259 Then
                             ' BitConverter.ToString gives hyphen-separated hex, so bytes 5 and 0
-                            ' become "05-00". Mid(proval, 1, 2) is therefore the first byte.
-                            Dim proval As String = BitConverter.ToString(pa(i).Value)
-                            If proval <> "" Then
-                                If Mid(proval, 1, 2) = "04" Then
-                                    imafom = "TIFF CCITT4"
+                            ' become "05-00". Mid(compression, 1, 2) is therefore the first byte.
+                            Dim compression As String = BitConverter.ToString(properties(i).Value)
+                            If compression <> "" Then
+                                If Mid(compression, 1, 2) = "04" Then
+                                    formatname = "TIFF CCITT4"
                                 Else
-                                    If Mid(proval, 1, 2) = "03" Then
-                                        imafom = "TIFF CCITT3"
+                                    If Mid(compression, 1, 2) = "03" Then
+                                        formatname = "TIFF CCITT3"
                                     Else
-                                        If Mid(proval, 1, 2) = "01" Then
-                                            imafom = "TIFF Uncompressed"
+                                        If Mid(compression, 1, 2) = "01" Then
+                                            formatname = "TIFF Uncompressed"
                                         Else
                                             ' Only these two exact strings give a label. Any other
                                             ' value keeps the plain "TIFF" set above.
-                                            If proval = "05-00" Then imafom = "TIFF LZW"
-                                            If proval = "05-80" Then imafom = "TIFF Packbits"
+                                            If compression = "05-00" Then formatname = "TIFF LZW"
+                                            If compression = "05-80" Then formatname = "TIFF Packbits"
                                         End If
                                     End If
                                 End If
@@ -72,61 +67,58 @@ Partial Public Class Form1
                 End If
 
             Else
-                If bmp7.RawFormat.Equals(System.Drawing.Imaging.ImageFormat.Jpeg) Then imafom = "JPEG"
-                If bmp7.RawFormat.Equals(System.Drawing.Imaging.ImageFormat.Gif) Then imafom = "GIF"
-                If bmp7.RawFormat.Equals(System.Drawing.Imaging.ImageFormat.Png) Then imafom = "PNG"
-                If bmp7.RawFormat.Equals(System.Drawing.Imaging.ImageFormat.Bmp) Then imafom = "Bitmap"
-                If bmp7.RawFormat.Equals(System.Drawing.Imaging.ImageFormat.Wmf) Then imafom = "Metafile"
-                If bmp7.RawFormat.Equals(System.Drawing.Imaging.ImageFormat.Exif) Then imafom = "EXIF"
-                If bmp7.RawFormat.Equals(System.Drawing.Imaging.ImageFormat.Emf) Then imafom = "EMF"
-                If bmp7.RawFormat.Equals(System.Drawing.Imaging.ImageFormat.Icon) Then imafom = "ICON"
+                If filebmp.RawFormat.Equals(System.Drawing.Imaging.ImageFormat.Jpeg) Then formatname = "JPEG"
+                If filebmp.RawFormat.Equals(System.Drawing.Imaging.ImageFormat.Gif) Then formatname = "GIF"
+                If filebmp.RawFormat.Equals(System.Drawing.Imaging.ImageFormat.Png) Then formatname = "PNG"
+                If filebmp.RawFormat.Equals(System.Drawing.Imaging.ImageFormat.Bmp) Then formatname = "Bitmap"
+                If filebmp.RawFormat.Equals(System.Drawing.Imaging.ImageFormat.Wmf) Then formatname = "Metafile"
+                If filebmp.RawFormat.Equals(System.Drawing.Imaging.ImageFormat.Exif) Then formatname = "EXIF"
+                If filebmp.RawFormat.Equals(System.Drawing.Imaging.ImageFormat.Emf) Then formatname = "EMF"
+                If filebmp.RawFormat.Equals(System.Drawing.Imaging.ImageFormat.Icon) Then formatname = "ICON"
             End If
 
 
-            ' With Photosize.width at 0, resolution supplies the PPI and inches are pixels divided
+            ' With photosize.Width at 0, resolution supplies the PPI and inches are pixels divided
             ' by it. For example, 3000 pixels at 300 gives 10.00. A resolution of 0 makes the
             ' sizes Single infinity.
-            If Photosize.width = 0 Then
-                x = resolution
-                wid = CSng(bmp.Width / x)
-                hig = CSng(bmp.height / x)
+            If photosize.Width = 0 Then
+                ppi = resolution
+                widthinches = bmp.Width / ppi
+                heightinches = bmp.Height / ppi
             Else
                 ' A wider-than-tall image swaps the print width and height, and PPI becomes pixels
                 ' over the long side. For example, 3000 pixels over 10 inches gives 300 PPI.
                 If bmp.Width > bmp.Height Then
-                    x = CInt(CSng(bmp.Width / photosize.height))
-                    wid = photosize.height
-                    hig = photosize.width
+                    ppi = CInt(CSng(bmp.Width / photosize.Height))
+                    widthinches = photosize.Height
+                    heightinches = photosize.Width
                 Else
-                    x = CInt(CSng(bmp.Width / photosize.width))
-                    wid = photosize.width
-                    hig = photosize.height
+                    ppi = CInt(CSng(bmp.Width / photosize.Width))
+                    widthinches = photosize.Width
+                    heightinches = photosize.Height
                 End If
             End If
-            i = x
-            mwid = wid.ToString("0.00")
-            mhig = hig.ToString("0.00")
 
 
 
             ' Pixel sizes and the pixel format are read from bmp, not from the file just opened.
-            ' Only the format label comes from bmp7.
-            titwidth = "Width: " & bmp.Width & " pixels, " & x & " PPI, " & mwid & " Inches"
-            tithast = "Height: " & bmp.Height & " pixels, " & x & " PPI, " & mhig & " Inches"
-            titres = "PixelFormat: " & bmp.PixelFormat.ToString
-            imafom = "Source Graphics Format: " & imafom
+            ' Only the format label comes from filebmp.
+            widthline = "Width: " & bmp.Width & " pixels, " & ppi & " PPI, " & widthinches.ToString("0.00") & " Inches"
+            heightline = "Height: " & bmp.Height & " pixels, " & ppi & " PPI, " & heightinches.ToString("0.00") & " Inches"
+            formatline = "PixelFormat: " & bmp.PixelFormat.ToString
+            formatname = "Source Graphics Format: " & formatname
 
-            MessageBox.Show(imafom & vbNewLine & titwidth & vbNewLine & tithast & vbNewLine & titres & vbNewLine & vbNewLine, "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show(formatname & vbNewLine & widthline & vbNewLine & heightline & vbNewLine & formatline & vbNewLine & vbNewLine, "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
-            If Not bmp7 Is Nothing Then
-                bmp7.Dispose()
+            If Not filebmp Is Nothing Then
+                filebmp.Dispose()
             End If
 
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
-            If Not bmp7 Is Nothing Then
-                bmp7.Dispose()
+            If Not filebmp Is Nothing Then
+                filebmp.Dispose()
             End If
 
         End Try
@@ -177,7 +169,7 @@ Partial Public Class Form1
         Else
 
             ' Reducing needs a print size and a resolution of at least 97.
-            If Photosize.width = 0 Or resolution < 97 Then
+            If photosize.Width = 0 Or resolution < 97 Then
                 ReducePixelsAndPPIToolStripMenuItem.Enabled = False
             Else
                 ReducePixelsAndPPIToolStripMenuItem.Enabled = True
