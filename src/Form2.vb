@@ -30,7 +30,7 @@ Public Class Form2
         rotate = False
         ' r is source pixels per preview pixel. For example, a 1840-pixel bitmap over the
         ' 184-pixel box gives r = 8, so the preview starts 230 pixels wide.
-        r = CSng(bmp.Width / PictureBox1.Width * 0.8)
+        r = bmp.Width / PictureBox1.Width * 0.8
         ListBox1.Items.Add("2 x 3  Inch")
         ListBox1.Items.Add("2.5 x 3.5  Inch")
         ListBox1.Items.Add("3 x 5  Inch")
@@ -221,9 +221,9 @@ Public Class Form2
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim pix As Bitmap
         Dim gr As Graphics
-        Dim flag As Boolean
-        Dim r1, r2, r3 As Rectangle
-        Dim rad_max As Integer
+        Dim mask As Boolean
+        Dim target, source, ellipsebounds As Rectangle
+        Dim diameter As Integer
 
         Try
 
@@ -243,27 +243,27 @@ Public Class Form2
             ' The source rectangle maps the panel's visible area back to bitmap pixels by
             ' multiplying by r. For example, PictureBox1.Left = -20 and r = 8 give a source x of
             ' (1 + 20) * 8 = 168.
-            r2 = New Rectangle((1 - PictureBox1.Left) * r, (1 - PictureBox1.Top) * r, (Panel1.Width - 1) * r, (Panel1.Height - 1) * r)
-            r1 = New Rectangle(bordersize, bordersize, pix.Width - bordersize * 2, pix.Height - bordersize * 2)
-            gr.DrawImage(bmp, r1, r2, GraphicsUnit.Pixel)
-            flag = False
+            source = New Rectangle((1 - PictureBox1.Left) * r, (1 - PictureBox1.Top) * r, (Panel1.Width - 1) * r, (Panel1.Height - 1) * r)
+            target = New Rectangle(bordersize, bordersize, pix.Width - bordersize * 2, pix.Height - bordersize * 2)
+            gr.DrawImage(bmp, target, source, GraphicsUnit.Pixel)
+            mask = False
 
 
             If RadioButtonEllipse1.Checked Then
-                r3 = New Rectangle(bordersize, bordersize, pix.Width - 8 - bordersize * 2, pix.Height - 8 - bordersize * 2)
-                flag = True
+                ellipsebounds = New Rectangle(bordersize, bordersize, pix.Width - 8 - bordersize * 2, pix.Height - 8 - bordersize * 2)
+                mask = True
             ElseIf RadioButtonEllipse2.Checked Then
                 ' The circle's diameter is the shorter side minus 6 pixels and both borders. It is
                 ' centred along the longer side.
-                rad_max = Math.Min(pix.Width, pix.Height) - 6 - bordersize * 2
+                diameter = Math.Min(pix.Width, pix.Height) - 6 - bordersize * 2
                 If pix.Width > pix.Height Then
-                    r3 = New Rectangle((pix.Width - rad_max) / 2, bordersize + 1, rad_max, rad_max)
+                    ellipsebounds = New Rectangle((pix.Width - diameter) / 2, bordersize + 1, diameter, diameter)
                 Else
-                    r3 = New Rectangle(bordersize + 1, (pix.Height - rad_max) / 2, rad_max, rad_max)
+                    ellipsebounds = New Rectangle(bordersize + 1, (pix.Height - diameter) / 2, diameter, diameter)
                 End If
-                flag = True
+                mask = True
             Else
-                ' In rectangular mode the composed image replaces bmp here, and flag stays False
+                ' In rectangular mode the composed image replaces bmp here, and mask stays False
                 ' so the mask step is skipped.
                 bmp.Dispose()
                 bmp = New Bitmap(pix)
@@ -271,7 +271,7 @@ Public Class Form2
                 gr.Dispose()
             End If
 
-            If flag Then
+            If mask Then
                 Try
                     Dim graphpath As New GraphicsPath
                     ' pix2 is cleared to white and pix is drawn through the elliptical clip, so
@@ -280,11 +280,11 @@ Public Class Form2
                     gr.Dispose()
                     gr = Graphics.FromImage(pix2)
                     gr.Clear(Color.White)
-                    r2 = New Rectangle(0, 0, pix.Width, pix.Height)
-                    r1 = New Rectangle(0, 0, pix.Width, pix.Height)
-                    graphpath.AddEllipse(r3)
+                    source = New Rectangle(0, 0, pix.Width, pix.Height)
+                    target = New Rectangle(0, 0, pix.Width, pix.Height)
+                    graphpath.AddEllipse(ellipsebounds)
                     gr.SetClip(graphpath)
-                    gr.DrawImage(pix, r1, r2, GraphicsUnit.Pixel)
+                    gr.DrawImage(pix, target, source, GraphicsUnit.Pixel)
                     bmp.Dispose()
                     bmp = New Bitmap(pix2)
                     gr.Dispose()
