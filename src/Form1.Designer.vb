@@ -1,8 +1,3 @@
-Imports System.drawing.drawing2d
-Imports System.Drawing.Imaging
-Imports System.io
-Imports Microsoft.VisualBasic.ControlChars
-
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 

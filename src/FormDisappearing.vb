@@ -44,8 +44,8 @@ Public Class FormDisappearing
         Dim graphics_path As New System.Drawing.Drawing2D.GraphicsPath()
         ' Add the arcs and lines to the path.
         Dim myPen As New Pen(Color.Black, 1)
-        Dim left As Integer = 0 + 1
-        Dim top As Integer = 0 + 1
+        Dim left As Integer = 1
+        Dim top As Integer = 1
         Dim right As Integer = 144 + widthplus
         Dim bottom As Integer = 24 + heightplus
         Dim gr As Graphics
@@ -60,12 +60,10 @@ Public Class FormDisappearing
         gr.SmoothingMode = SmoothingMode.AntiAlias
 
         Dim myBrush As Brush
-        Dim C As Color
-        C = windowcolor
 
         gr.DrawPath(myPen, graphics_path)
 
-        myBrush = New SolidBrush(C)
+        myBrush = New SolidBrush(windowcolor)
 
         gr.FillPath(myBrush, graphics_path)
         graphics_path.Dispose()
